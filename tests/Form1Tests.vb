@@ -2,29 +2,30 @@
 
 Public Class Form1Tests
 
-    'Shows Form1 so that Form1_Load runs, as the program's start does.
+    Private Const Hidden = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+
+    'Calls a protected member as Windows Forms or the program's start does.
+    Private Shared Function CallHidden(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, Hidden).Invoke(target, args)
+    End Function
+
+    'The main form that My.Application creates at the program's start, shown so that Form1_Load runs.
     Private Shared Function Started() As Form1
-        Dim f As New Form1
+        Dim app As New My.MyApplication
+        CallHidden(app, "OnCreateMainForm")
+        Dim f As Form1 = app.GetType().GetProperty("MainForm", Hidden).GetValue(app)
         f.Show()
         Application.DoEvents()
         Return f
     End Function
 
-    'Raises the key as the text box does when Enter is typed into it.
     Private Shared Sub PressEnter(ByVal box As TextBox)
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-            .Invoke(box, New Object() {New KeyPressEventArgs(Chr(13))})
+        CallHidden(box, "OnKeyPress", New KeyPressEventArgs(Chr(13)))
     End Sub
 
     <Fact>
     Sub StartShowsBannerWithFormatSAndDigitsBoxFocused()
-        'The main form that My.Application creates at the program's start.
-        Dim app As New My.MyApplication
-        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        app.GetType().GetMethod("OnCreateMainForm", flags).Invoke(app, Nothing)
-        Using f As Form1 = app.GetType().GetProperty("MainForm", flags).GetValue(app)
-            f.Show()
-            Application.DoEvents()
+        Using f = Started()
             Assert.Equal("NRICTools", f.Text)
             Assert.Equal("Welcome to NRICTools", f.Label2.Text)
             Assert.Equal("S", f.ComboBox1.Text)
@@ -73,8 +74,7 @@ Public Class Form1Tests
             f.Button1.PerformClick()
             f.TextBox2.Text = "S1234567D"
             f.Button2.PerformClick()
-            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-                .Invoke(f.Label2, New Object() {EventArgs.Empty})
+            CallHidden(f.Label2, "OnClick", EventArgs.Empty)
             Assert.Equal("before", Clipboard.GetText())
         End Using
     End Sub
