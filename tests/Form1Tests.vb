@@ -5,9 +5,9 @@ Public Class Form1Tests
     Private Const Hidden = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
 
     'Calls a protected member as Windows Forms or the program's start does.
-    Private Shared Function CallHidden(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return target.GetType().GetMethod(name, Hidden).Invoke(target, args)
-    End Function
+    Private Shared Sub CallHidden(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object)
+        target.GetType().GetMethod(name, Hidden).Invoke(target, args)
+    End Sub
 
     'The main form that My.Application creates at the program's start, shown so that Form1_Load runs.
     Private Shared Function Started() As Form1
