@@ -392,9 +392,9 @@ Public Class Form1
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
         If e.KeyChar = Chr(13) Then
             Label2.Text = GenerateNRIC(ComboBox1.Text + TextBox1.Text) 'Generates NRIC
-            ' This marks Label2 as holding generated output so a click copies it; validation
-            ' messages clear the flag.
-            CopyOrNot = True
+            ' This marks Label2 as holding generated output so a click copies it; a failed
+            ' generation, shown as False, and validation messages clear the flag.
+            CopyOrNot = Label2.Text <> "False"
             ' This keeps the Enter key from being passed on to the text box.
             e.Handled = True
         End If
@@ -406,7 +406,7 @@ Public Class Form1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         Label2.Text = GenerateNRIC(ComboBox1.Text + TextBox1.Text) 'Generates NRIC
-        CopyOrNot = True
+        CopyOrNot = Label2.Text <> "False"
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

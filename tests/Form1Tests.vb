@@ -76,6 +76,11 @@ Public Class Form1Tests
             f.Button2.PerformClick()
             CallHidden(f.Label2, "OnClick", EventArgs.Empty)
             Assert.Equal("before", Clipboard.GetText())
+
+            f.TextBox1.Text = "1a"
+            f.Button1.PerformClick()
+            CallHidden(f.Label2, "OnClick", EventArgs.Empty)
+            Assert.Equal("before", Clipboard.GetText())
         End Using
     End Sub
 
