@@ -284,7 +284,7 @@ Public Class Form1
                     Else
                         ' This pads the typed digits out to seven; "12" loops from 2 to 6 and
                         ' appends five random digits.
-                        For i As Integer = suffix.ToString.Length To 6 'this loop will loop until it fills up the missing charSpace
+                        For i As Integer = suffix.Length To 6 'this loop will loop until it fills up the missing charSpace
                             suffix = suffix & rnd.Next(0, 10)
                         Next i
                     End If
@@ -293,7 +293,7 @@ Public Class Form1
                     Dim toCheckSum As Integer
 
                     'checksum calculation
-                    toCheckSum = (suffix.ToString.Substring(0, 1) * 2) + (suffix.ToString.Substring(1, 1) * 7) + (suffix.ToString.Substring(2, 1) * 6) + (suffix.ToString.Substring(3, 1) * 5) + (suffix.ToString.Substring(4, 1) * 4) + (suffix.ToString.Substring(5, 1) * 3) + (suffix.ToString.Substring(6, 1) * 2)
+                    toCheckSum = (suffix.Substring(0, 1) * 2) + (suffix.Substring(1, 1) * 7) + (suffix.Substring(2, 1) * 6) + (suffix.Substring(3, 1) * 5) + (suffix.Substring(4, 1) * 4) + (suffix.Substring(5, 1) * 3) + (suffix.Substring(6, 1) * 2)
                     If FirstChar = "T" Then
                         toCheckSum = toCheckSum + 4
                     ElseIf FirstChar = "G" Then
@@ -355,7 +355,7 @@ Public Class Form1
                             SuffixAlpha = "K"
                         End If
                     End If
-                    result = FirstChar + suffix.ToString + SuffixAlpha
+                    result = FirstChar + suffix + SuffixAlpha
 
                     result = result.ToUpper
                     Return result
