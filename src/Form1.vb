@@ -390,7 +390,7 @@ Public Class Form1
     End Sub
 
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Label2.Text = GenerateNRIC(ComboBox1.Text + TextBox1.Text) 'Generates NRIC
             ' This marks Label2 as holding generated output so a click copies it; a failed
             ' generation, shown as False, and validation messages clear the flag.
@@ -425,7 +425,7 @@ Public Class Form1
     End Sub
 
     Private Sub TextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox2.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             If TextBox2.Text = Nothing Then
                 Label2.Text = "No input detected"
             Else
