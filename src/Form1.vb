@@ -7,7 +7,7 @@ Public Class Form1
     ''' This returns False whenever Authorized has not been set, so AuthorizeDLL must run first.
     ''' </summary>
     Function ValidateNRIC(ByVal NRIC As String) 'Return True = valid, Return False = not valid
-        Dim AuthorisedCharSet As Boolean = False 'defaulted to false, changes to true when the NRIC is valid
+        Dim IsValid As Boolean = False 'defaulted to false, changes to true when the NRIC is valid
         If Authorized = True Then
 
             Try
@@ -24,7 +24,7 @@ Public Class Form1
 
 
                 ' Any other length, or a first letter other than S, T, F or G, leaves
-                ' AuthorisedCharSet False.
+                ' IsValid False.
                 If NRIC.Length = 9 Then
                     Select Case NRIC.Substring(0, 1)
 
@@ -72,58 +72,58 @@ Public Class Form1
                         Select Case Answer2
                             Case 1
                                 If validateNRICInputString1 = "A" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 2
                                 If validateNRICInputString1 = "B" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 3
                                 If validateNRICInputString1 = "C" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 4
                                 If validateNRICInputString1 = "D" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 5
                                 If validateNRICInputString1 = "E" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 6
                                 If validateNRICInputString1 = "F" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 7
                                 If validateNRICInputString1 = "G" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 8
                                 If validateNRICInputString1 = "H" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 9
                                 If validateNRICInputString1 = "I" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 10
                                 If validateNRICInputString1 = "Z" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 11
                                 If validateNRICInputString1 = "J" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                         End Select
                    End If
@@ -154,59 +154,59 @@ Public Class Form1
                         Select Case CheckSumm
                             Case 1
                                 If CheckingString = "K" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 2
                                 If CheckingString = "L" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 3
                                 If CheckingString = "M" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 4
                                 If CheckingString = "N" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 5
                                 If CheckingString = "P" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 6
                                 If CheckingString = "Q" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 7
                                 If CheckingString = "R" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 8
 
                                 If CheckingString = "T" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 9
                                 If CheckingString = "U" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 10
                                 If CheckingString = "W" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
                             Case 11
                                 If CheckingString = "X" Then
-                                    AuthorisedCharSet = True
-                                Else : AuthorisedCharSet = False
+                                    IsValid = True
+                                Else : IsValid = False
                                 End If
 
                         End Select
@@ -219,7 +219,7 @@ Public Class Form1
 
         End If
 
-        Return AuthorisedCharSet
+        Return IsValid
     End Function
 
 
